@@ -1,0 +1,93 @@
+Imports System.IO
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+'Job 1: Start mit und ohne "Gel Instruments.ini" neben der exe
+Public Class clsTestStart
+
+    Public Shared ReadOnly strIniFile As String = Path.Combine(Application.StartupPath, "Gel Instruments.ini")
+
+    'Schreibt die INI und einen Log-Ordner mit zwei Dateien, wie das Programm sie vorfindet
+    Public Shared Function writeIni(ByVal strHide As String) As String
+        Dim strDir As String = Path.Combine(Path.GetTempPath(), "GelLogs" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(strDir)
+        For Each strName In {"a", "b"}
+            File.WriteAllText(Path.Combine(strDir, strName & ".csv"), "Probe;P-" & strName & vbCrLf & "Charge-Nr.;C1" & vbCrLf & "Test-Nr.;T1" & vbCrLf & _
+                "---" & vbCrLf & "Zeit;Temp.;Kraft" & vbCrLf & "00:00:00;21;1" & vbCrLf & "00:30:00;70;2" & vbCrLf & "01:05:00;95;3" & vbCrLf)
+        Next
+        File.WriteAllText(strIniFile, "[General]" & vbCrLf & "HideEnviroment= " & strHide & vbCrLf & _
+            "[Tab-Settings]" & vbCrLf & "Language=1" & vbCrLf & "Measurement-Interval=2" & vbCrLf & "Probe-Measuring-Time=30" & vbCrLf & _
+            "MeasurementDataDir=" & strDir & vbCrLf & "[Tab-Channel1]" & vbCrLf & "Product-Name=Epoxy" & vbCrLf & "Charge-Nr=C7" & vbCrLf & _
+            "With-Heating=True" & vbCrLf & "Heating-Temp=80" & vbCrLf)
+        Return strDir
+    End Function
+
+    'Neustart: Modulwerte wie beim Programmstart, frmMaster neu laden
+    Public Shared Sub startForm()
+        bolHideTab = True
+        bolIsStartedCh1 = False
+        bolCh1 = False
+        frmMaster.Show()
+    End Sub
+
+    <Fact>
+    Public Sub StartWithIniFillsFields()
+        Dim strDir As String = writeIni("false")
+        Try
+            startForm()
+            Assert.Equal("Epoxy", frmMaster.TxtCh1Product.Text)
+            Assert.Equal("C7", frmMaster.TxtCh1ChargeNr.Text)
+            Assert.True(frmMaster.CheckCh1Heat.Checked)
+            Assert.Equal("80", frmMaster.TxtCh1SetHeatSV1.Text)
+            Assert.Equal("30", frmMaster.TxtParaStopp.Text)
+            Assert.Equal("2", frmMaster.TxtParaInterval.Text)
+            Assert.Equal(strDir, frmMaster.TxtParaFilePath.Text)
+            Assert.Equal(1, frmMaster.ComboParaLanguage.SelectedIndex)
+            Assert.Equal(2, frmMaster.DataGridView1.Rows.Count)
+            Assert.True(frmMaster.TxtCh1Product.Enabled)
+            Assert.True(frmMaster.TabControl.TabPages.Contains(frmMaster.TabPage3))
+        Finally
+            frmMaster.Close()
+            File.Delete(strIniFile)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StartWithoutIniKeepsDefaults()
+        File.Delete(strIniFile)
+        startForm()
+        Assert.Equal("1", frmMaster.TxtParaInterval.Text)
+        Assert.Equal(0, frmMaster.ComboParaLanguage.SelectedIndex)
+        Assert.True(frmMaster.CheckCh1Temp.Checked)
+        Assert.Equal("", frmMaster.TxtCh1Product.Text)
+        Assert.Equal(0, frmMaster.DataGridView1.Rows.Count)
+        Assert.False(frmMaster.TabControl.TabPages.Contains(frmMaster.TabPage3))
+        frmMaster.Close()
+    End Sub
+
+    'Nur FALSE zeigt den Environment-Tab
+    <Fact>
+    Public Sub HideEnviromentOtherThanFalseHidesTab()
+        writeIni("no")
+        Try
+            startForm()
+            Assert.False(frmMaster.TabControl.TabPages.Contains(frmMaster.TabPage3))
+        Finally
+            frmMaster.Close()
+            File.Delete(strIniFile)
+        End Try
+    End Sub
+
+    'INI-Reader: Sektion, fehlender Schlüssel, Länge
+    <Fact>
+    Public Sub WertLesenTakesKeyOfItsSectionOnly()
+        Dim ini As New clsIniDatei With {.Pfad = Path.GetTempFileName()}
+        File.WriteAllText(ini.Pfad, "[A]" & vbCrLf & "Key=one" & vbCrLf & "[B]" & vbCrLf & " key = two words " & vbCrLf)
+        Assert.Equal("two words", ini.WertLesen("B", "Key", "x", 1024))
+        Assert.Equal("tw", ini.WertLesen("B", "Key", "x", 3))
+        Assert.Equal("x", ini.WertLesen("A", "Other", "x", 1024))
+        Assert.Equal("x", ini.WertLesen("C", "Key", "x", 1024))
+        File.Delete(ini.Pfad)
+        Assert.Equal("x", ini.WertLesen("A", "Key", "x", 1024))
+    End Sub
+
+End Class
