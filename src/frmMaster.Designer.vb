@@ -98,6 +98,11 @@ Partial Class frmMaster
         Me.ComboParaLanguage = New ComboBox()
         Me.ChartCh1 = New System.Windows.Forms.DataVisualization.Charting.Chart()
         Me.DataGridView1 = New DataGridView()
+        Me.BtnLogRefresh = New Button()
+        Me.BtnLogShow = New Button()
+        Me.BtnLogDeSelect = New Button()
+        Me.BtnLogDelete = New Button()
+        Me.BtnLogGraph = New Button()
         Me.ChartLogForce = New System.Windows.Forms.DataVisualization.Charting.Chart()
         Me.TabControl.SuspendLayout()
         Me.SuspendLayout()
@@ -190,6 +195,11 @@ Partial Class frmMaster
         Me.TabPage1.Controls.Add(Me.ChartCh1)
         Me.TabPage2.Controls.Add(Me.ComboParaLanguage)
         Me.TabPage4.Controls.Add(Me.DataGridView1)
+        Me.TabPage4.Controls.Add(Me.BtnLogRefresh)
+        Me.TabPage4.Controls.Add(Me.BtnLogShow)
+        Me.TabPage4.Controls.Add(Me.BtnLogDeSelect)
+        Me.TabPage4.Controls.Add(Me.BtnLogDelete)
+        Me.TabPage4.Controls.Add(Me.BtnLogGraph)
         Me.TabPage5.Controls.Add(Me.ChartLogForce)
         '
         'Felder
@@ -382,6 +392,24 @@ Partial Class frmMaster
         Me.DataGridView1.Name = "DataGridView1"
         Me.DataGridView1.Size = New Size(870, 540)
         '
+        'Log-File Buttons
+        '
+        Me.BtnLogRefresh.Location = New Point(885, 6)
+        Me.BtnLogRefresh.Name = "BtnLogRefresh"
+        Me.BtnLogRefresh.Text = "Refresh"
+        Me.BtnLogShow.Location = New Point(885, 36)
+        Me.BtnLogShow.Name = "BtnLogShow"
+        Me.BtnLogShow.Text = "Show"
+        Me.BtnLogDeSelect.Location = New Point(885, 66)
+        Me.BtnLogDeSelect.Name = "BtnLogDeSelect"
+        Me.BtnLogDeSelect.Text = "Deselect"
+        Me.BtnLogDelete.Location = New Point(885, 96)
+        Me.BtnLogDelete.Name = "BtnLogDelete"
+        Me.BtnLogDelete.Text = "Delete"
+        Me.BtnLogGraph.Location = New Point(885, 126)
+        Me.BtnLogGraph.Name = "BtnLogGraph"
+        Me.BtnLogGraph.Text = "Graph"
+        '
         'ChartLogForce
         '
         Me.ChartLogForce.ChartAreas.Add(ChartArea2)
@@ -472,6 +500,11 @@ Partial Class frmMaster
     Friend WithEvents ComboParaLanguage As ComboBox
     Friend WithEvents ChartCh1 As System.Windows.Forms.DataVisualization.Charting.Chart
     Friend WithEvents DataGridView1 As DataGridView
+    Friend WithEvents BtnLogRefresh As Button
+    Friend WithEvents BtnLogShow As Button
+    Friend WithEvents BtnLogDeSelect As Button
+    Friend WithEvents BtnLogDelete As Button
+    Friend WithEvents BtnLogGraph As Button
     Friend WithEvents ChartLogForce As System.Windows.Forms.DataVisualization.Charting.Chart
 
 End Class

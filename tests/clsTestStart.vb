@@ -1,33 +1,7 @@
 Imports System.IO
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 'Job 1: Start mit und ohne "Gel Instruments.ini" neben der exe
 Public Class clsTestStart
-
-    Public Shared ReadOnly strIniFile As String = Path.Combine(Application.StartupPath, "Gel Instruments.ini")
-
-    'Schreibt die INI und einen Log-Ordner mit zwei Dateien, wie das Programm sie vorfindet
-    Public Shared Function writeIni(ByVal strHide As String) As String
-        Dim strDir As String = Path.Combine(Path.GetTempPath(), "GelLogs" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(strDir)
-        For Each strName In {"a", "b"}
-            File.WriteAllText(Path.Combine(strDir, strName & ".csv"), "Probe;P-" & strName & vbCrLf & "Charge-Nr.;C1" & vbCrLf & "Test-Nr.;T1" & vbCrLf & _
-                "---" & vbCrLf & "Zeit;Temp.;Kraft" & vbCrLf & "00:00:00;21;1" & vbCrLf & "00:30:00;70;2" & vbCrLf & "01:05:00;95;3" & vbCrLf)
-        Next
-        File.WriteAllText(strIniFile, "[General]" & vbCrLf & "HideEnviroment= " & strHide & vbCrLf & _
-            "[Tab-Settings]" & vbCrLf & "Language=1" & vbCrLf & "Measurement-Interval=2" & vbCrLf & "Probe-Measuring-Time=30" & vbCrLf & _
-            "MeasurementDataDir=" & strDir & vbCrLf & "[Tab-Channel1]" & vbCrLf & "Product-Name=Epoxy" & vbCrLf & "Charge-Nr=C7" & vbCrLf & _
-            "With-Heating=True" & vbCrLf & "Heating-Temp=80" & vbCrLf)
-        Return strDir
-    End Function
-
-    'Neustart: Modulwerte wie beim Programmstart, frmMaster neu laden
-    Public Shared Sub startForm()
-        bolHideTab = True
-        bolIsStartedCh1 = False
-        bolCh1 = False
-        frmMaster.Show()
-    End Sub
 
     <Fact>
     Public Sub StartWithIniFillsFields()
@@ -46,8 +20,7 @@ Public Class clsTestStart
             Assert.True(frmMaster.TxtCh1Product.Enabled)
             Assert.True(frmMaster.TabControl.TabPages.Contains(frmMaster.TabPage3))
         Finally
-            frmMaster.Close()
-            File.Delete(strIniFile)
+            closeForm()
         End Try
     End Sub
 
@@ -72,8 +45,7 @@ Public Class clsTestStart
             startForm()
             Assert.False(frmMaster.TabControl.TabPages.Contains(frmMaster.TabPage3))
         Finally
-            frmMaster.Close()
-            File.Delete(strIniFile)
+            closeForm()
         End Try
     End Sub
 
