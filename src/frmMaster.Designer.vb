@@ -26,6 +26,10 @@ Partial Class frmMaster
         Dim ChartArea2 As New System.Windows.Forms.DataVisualization.Charting.ChartArea()
         Dim Series4 As New System.Windows.Forms.DataVisualization.Charting.Series()
         Me.components = New System.ComponentModel.Container()
+        Me.BtnCh1Start = New Button()
+        Me.BtnCh1Stop = New Button()
+        Me.TimerCh1 = New Timer(Me.components)
+        Me.SerialPort1 = New System.IO.Ports.SerialPort(Me.components)
         Me.TabControl = New TabControl()
         Me.TabPage1 = New TabPage()
         Me.TabPage2 = New TabPage()
@@ -193,6 +197,8 @@ Partial Class frmMaster
         Me.TabPage3.Controls.Add(Me.Label30)
         Me.TabPage3.Controls.Add(Me.TxtParaAdjust2Ch2)
         Me.TabPage1.Controls.Add(Me.ChartCh1)
+        Me.TabPage1.Controls.Add(Me.BtnCh1Start)
+        Me.TabPage1.Controls.Add(Me.BtnCh1Stop)
         Me.TabPage2.Controls.Add(Me.ComboParaLanguage)
         Me.TabPage4.Controls.Add(Me.DataGridView1)
         Me.TabPage4.Controls.Add(Me.BtnLogRefresh)
@@ -365,6 +371,19 @@ Partial Class frmMaster
         Me.CheckCh1Temp.Name = "CheckCh1Temp"
         Me.CheckCh1Temp.Text = "Temperature"
         '
+        'BtnCh1Start, BtnCh1Stop
+        '
+        Me.BtnCh1Start.Location = New Point(6, 300)
+        Me.BtnCh1Start.Name = "BtnCh1Start"
+        Me.BtnCh1Start.Text = "Start"
+        Me.BtnCh1Stop.Location = New Point(90, 300)
+        Me.BtnCh1Stop.Name = "BtnCh1Stop"
+        Me.BtnCh1Stop.Text = "Stop"
+        '
+        'SerialPort1
+        '
+        Me.SerialPort1.PortName = "COM1"
+        '
         'ComboParaLanguage
         '
         Me.ComboParaLanguage.DropDownStyle = ComboBoxStyle.DropDownList
@@ -498,6 +517,10 @@ Partial Class frmMaster
     Friend WithEvents CheckCh1Heat As CheckBox
     Friend WithEvents CheckCh1Temp As CheckBox
     Friend WithEvents ComboParaLanguage As ComboBox
+    Friend WithEvents BtnCh1Start As Button
+    Friend WithEvents BtnCh1Stop As Button
+    Friend WithEvents TimerCh1 As Timer
+    Friend WithEvents SerialPort1 As System.IO.Ports.SerialPort
     Friend WithEvents ChartCh1 As System.Windows.Forms.DataVisualization.Charting.Chart
     Friend WithEvents DataGridView1 As DataGridView
     Friend WithEvents BtnLogRefresh As Button

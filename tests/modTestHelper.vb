@@ -21,7 +21,7 @@ Module modTestHelper
             File.WriteAllLines(Path.Combine(strDir, strName & ".csv"), lstLines)
         Next
         File.WriteAllText(strIniFile, "[General]" & vbCrLf & "HideEnviroment= " & strHide & vbCrLf & _
-            "[Tab-Settings]" & vbCrLf & "Language=1" & vbCrLf & "Measurement-Interval=2" & vbCrLf & "Probe-Measuring-Time=30" & vbCrLf & _
+            "[Tab-Settings]" & vbCrLf & "Language=1" & vbCrLf & "Measurement-Interval=2" & vbCrLf & "Probe-Measuring-Time=30" & vbCrLf & "Resistance-Diff-Delay=60" & vbCrLf & _
             "MeasurementDataDir=" & strDir & vbCrLf & "[Tab-Channel1]" & vbCrLf & "Product-Name=Epoxy" & vbCrLf & "Charge-Nr=C7" & vbCrLf & _
             "With-Heating=True" & vbCrLf & "Heating-Temp=80" & vbCrLf)
         Return strDir
