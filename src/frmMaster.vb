@@ -14,6 +14,7 @@ Public Class frmMaster
             MsgBox(SerialPort1.PortName & ": " & ex.Message)
             Exit Sub
         End Try
+        strBufferCh1 = ""
         modMeasureLogic.startMeasureCh1()
     End Sub
 
