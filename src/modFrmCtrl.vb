@@ -55,6 +55,7 @@ Module modFrmCtrl
 
     Public bolIntervallChange = False
     Public Sub initFormLoad()
+        Dim strWert As String
 
         'parameters for Application initialisieren
         intLanguage = 0
@@ -72,12 +73,15 @@ Module modFrmCtrl
             If UCase(Trim(clsAppIni.WertLesen("General", "HideEnviroment", "", 1024))) = "FALSE" Then
                 bolHideTab = False
             End If
-            intLanguage = CInt(clsAppIni.WertLesen("Tab-Settings", "Language", "", 1024))
+            ' A missing or empty entry keeps its default.
+            strWert = clsAppIni.WertLesen("Tab-Settings", "Language", "", 1024)
+            If strWert <> "" Then intLanguage = CInt(strWert)
             strMeasureInterval = clsAppIni.WertLesen("Tab-Settings", "Measurement-Interval", "", 1024)
+            If strMeasureInterval = "" Then strMeasureInterval = 1
             strResistDiffDeleay = clsAppIni.WertLesen("Tab-Settings", "Resistance-Diff-Delay", "", 1024)
-            ' A missing delay entry falls back to "0".
             If strResistDiffDeleay = "" Then strResistDiffDeleay = 0
             strMeasureingTime = clsAppIni.WertLesen("Tab-Settings", "Probe-Measuring-Time", "", 1024)
+            If strMeasureingTime = "" Then strMeasureingTime = 99999
             frmMaster.TxtParaStopp.Text = strMeasureingTime
             ' Must be set before logFilesList is called below, because logFilesList enumerates the
             ' directory taken from this text box.
@@ -90,7 +94,8 @@ Module modFrmCtrl
             frmMaster.TxtCh1TestNr.Text = clsAppIni.WertLesen("Tab-Channel1", "Test-Nr", "", 1024)
             frmMaster.TxtCh1MixRatio.Text = clsAppIni.WertLesen("Tab-Channel1", "Mixture-Ratio", "", 1024)
             frmMaster.TxtCh1TestQuant.Text = clsAppIni.WertLesen("Tab-Channel1", "Product-Quantity", "", 1024)
-            frmMaster.CheckCh1Heat.Checked = CBool(clsAppIni.WertLesen("Tab-Channel1", "With-Heating", "", 1024))
+            strWert = clsAppIni.WertLesen("Tab-Channel1", "With-Heating", "", 1024)
+            If strWert <> "" Then frmMaster.CheckCh1Heat.Checked = CBool(strWert)
             frmMaster.TxtCh1SetHeatSV1.Text = clsAppIni.WertLesen("Tab-Channel1", "Heating-Temp", "", 1024)
 
             frmMaster.TxtParaAdjust1Ch2.Text = "waiting ..."

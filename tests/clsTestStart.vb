@@ -37,6 +37,25 @@ Public Class clsTestStart
         frmMaster.Close()
     End Sub
 
+    'Fehlende oder leere Einträge: die Vorgaben bleiben, und eine Messung läuft damit
+    <Fact>
+    Public Sub StartWithIniLackingEntriesKeepsDefaults()
+        File.WriteAllText(strIniFile, "[General]" & vbCrLf & "[Tab-Channel1]" & vbCrLf & "With-Heating=" & vbCrLf)
+        Try
+            startForm()
+            Assert.Equal(0, frmMaster.ComboParaLanguage.SelectedIndex)
+            Assert.False(frmMaster.CheckCh1Heat.Checked)
+            Assert.Equal({"1", "99999"}, {frmMaster.TxtParaInterval.Text, frmMaster.TxtParaStopp.Text})
+            startMeasureCh1()
+            Assert.Equal(1000, frmMaster.TimerCh1.Interval)
+            measureValuesCh1("40.5;1.2;10;0")
+            Assert.Equal("measuring", frmMaster.TxtCh1StateMeasure.Text)
+            stopMeasureCh1()
+        Finally
+            closeForm()
+        End Try
+    End Sub
+
     'Nur FALSE zeigt den Environment-Tab
     <Fact>
     Public Sub HideEnviromentOtherThanFalseHidesTab()
