@@ -479,6 +479,8 @@ Module modFrmCtrl
             For Each chkFile In files
                 ' Starts at 1 because slot 0 is reserved for the checkbox column.
                 intRowCount = 1
+                ' Leere Slots je Datei, damit keine Werte der vorigen Datei stehen bleiben.
+                ReDim strValues(15)
                 Try
                     Using sr As StreamReader = File.OpenText(chkFile)
 
