@@ -659,7 +659,8 @@ Module modFrmCtrl
             frmMaster.ChartLogForce.ChartAreas(0).AxisX.Interval = 50       'Interval
             frmMaster.ChartLogForce.ChartAreas(0).AxisY.Maximum = 400  'Ende
             frmMaster.ChartLogForce.ChartAreas(0).AxisY.Interval = 20       'Interval
-
+            intAxisXMax = intAxisXMaxStart
+            intAxisYMax = intAxisYMaxStart
 
 
             For I = 0 To intRowCount - 1
@@ -691,8 +692,8 @@ Module modFrmCtrl
                                 lngSecVal = CLng(TimeValue(0) * 3600) + CLng(TimeValue(1) * 60) + CLng(TimeValue(2))
 
 
-                                ' The maxima are not reset before reading. They start from the
-                                ' value left in the module, so the axes only grow here.
+                                ' The maxima start from the start scale set above, so the axes
+                                ' fit this file alone.
                                 If intAxisXMax < (lngSecVal / 60) + 1 Then
 
                                     intAxisXMax = CInt((lngSecVal / 60) + 1)

@@ -70,8 +70,6 @@ Public Class clsTestLogFiles
     'x in Minuten, y Temperatur, Zeilen über 400 fallen weg; Achsen aus den Daten
     <Fact>
     Public Sub GraphPlotsTheOneCheckedFile()
-        intAxisXMax = intAxisXMaxStart
-        intAxisYMax = intAxisYMaxStart
         rowOf("a.csv").Cells(0).Value = True
         frmMaster.BtnLogGraph.PerformClick()
         Dim ser = frmMaster.ChartLogForce.Series(0)
