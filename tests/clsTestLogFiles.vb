@@ -1,6 +1,6 @@
 Imports System.IO
 
-'Jobs 3 bis 5: Log-Files listen, anzeigen, abwählen, löschen, plotten über die Buttons im Tab Log-Files
+'Log-Files listen, anzeigen, abwählen, löschen, plotten über die Buttons im Tab Log-Files
 Public Class clsTestLogFiles
     Implements IDisposable
 

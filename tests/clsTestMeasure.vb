@@ -1,6 +1,6 @@
 Imports System.Windows.Forms.DataVisualization.Charting
 
-'Job 2: Messung Kanal 1 mit Geräte-Zeilen direkt an measureValuesCh1, und die Skalierung der Live-Charts
+'Messung Kanal 1 mit Geräte-Zeilen direkt an measureValuesCh1, und die Skalierung der Live-Charts
 Public Class clsTestMeasure
     Implements IDisposable
 

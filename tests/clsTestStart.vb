@@ -1,6 +1,6 @@
 Imports System.IO
 
-'Job 1: Start mit und ohne "Gel Instruments.ini" neben der exe
+'Start mit und ohne "Gel Instruments.ini" neben der exe
 Public Class clsTestStart
 
     <Fact>
