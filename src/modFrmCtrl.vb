@@ -486,7 +486,7 @@ Module modFrmCtrl
 
                         strValues(0) = CStr(False)
 
-                        strValues(13) = chkFile.ToString()
+                        strValues(13) = chkFile
 
 
                         ' Reads at most 12 header lines into slots 1 to 12. Slot 0 holds the
@@ -517,7 +517,7 @@ Module modFrmCtrl
                     frmMaster.DataGridView1.Rows.Add(strValues)
 
                 Catch ex As Exception
-                    MsgBox(chkFile.ToString & ": konnte nicht geöffnet werden, bitte alle Log-Files schliessen")
+                    MsgBox(chkFile & ": konnte nicht geöffnet werden, bitte alle Log-Files schliessen")
                 End Try
             Next
             ' Sorts by full path in descending order. Any new column must not break the "Log-File"
@@ -566,7 +566,6 @@ Module modFrmCtrl
     Public Sub logFilesDeSelect()
         Dim intCol As Integer = 0
         Dim I As Integer
-        Dim intRowCount As Integer = frmMaster.DataGridView1.Rows.Count
         For I = 0 To frmMaster.DataGridView1.RowCount - 1
             frmMaster.DataGridView1.Rows(I).Cells(intCol).Value = False
         Next I
@@ -578,7 +577,6 @@ Module modFrmCtrl
         Dim intMaxSelected As Integer = 20
         Dim intCountSelected As Integer = 0
         Dim intRowCount As Integer = frmMaster.DataGridView1.Rows.Count
-        Dim strDelFile As String
 
         'Are you shure ?? 
         If MsgBox("Delete selected Log-File(s): are you shure?", vbOKCancel) = vbOK Then
@@ -593,8 +591,6 @@ Module modFrmCtrl
             If intCountSelected <= intMaxSelected Then
                 For I = 0 To intRowCount - 1
                     If frmMaster.DataGridView1.Rows(I).Cells(0).Value = True Then
-                        strDelFile = CStr(frmMaster.DataGridView1.Rows(I).Cells(13).Value)
-
                         'Datei löschen
                         File.Delete(CStr(frmMaster.DataGridView1.Rows(I).Cells(13).Value))
 
@@ -629,8 +625,7 @@ Module modFrmCtrl
         ' Has room for two entries. Only index 0 is used, because exactly one file is plotted.
         Dim Legende(intMaxSelected) As String
         Dim TimeValue() As String
-        Dim TmpLine(4) As String
-        TimeValue = New String(3) {}
+        Dim TmpLine() As String
 
         Dim intRowCount As Integer = frmMaster.DataGridView1.Rows.Count
         ' Start values for the log scaling. Nothing in this routine changes them, so both sides
