@@ -17,7 +17,7 @@ Module modFrmCtrl
     Public dblIntervalPos, dblIntervalNeg As Double
     Public dblIntervalPosLog, dblIntervalNegLog As Double
     'DataGrid
-    Public intRowCount As Integer
+    Public intColNr As Integer
     Public diffSecondsTemp As Long
 
     Public bolHideTab As Boolean = True
@@ -440,7 +440,7 @@ Module modFrmCtrl
             Dim strValues(15) As String
             Dim strRead As String = ""
 
-            intRowCount = 0
+            intColNr = 0
             frmMaster.DataGridView1.Rows.Clear()
             ' The checkbox column has to be column 0. logFilesSelected, logFilesDelete and
             ' logFilesToGraph all test Cells(0).Value = True, and they read the path from
@@ -478,7 +478,7 @@ Module modFrmCtrl
             'Loading Log-Files in Grid
             For Each chkFile In files
                 ' Starts at 1 because slot 0 is reserved for the checkbox column.
-                intRowCount = 1
+                intColNr = 1
                 ' Leere Slots je Datei, damit keine Werte der vorigen Datei stehen bleiben.
                 ReDim strValues(15)
                 Try
@@ -492,15 +492,15 @@ Module modFrmCtrl
                         ' Reads at most 12 header lines into slots 1 to 12. Slot 0 holds the
                         ' checkbox value and slot 13 holds the file path, so the 14 values match
                         ' the 14 grid columns.
-                        While sr.Peek() >= 0 And intRowCount < 13
+                        While sr.Peek() >= 0 And intColNr < 13
                             strRead = sr.ReadLine()
                             ' A line containing "---" ends the header early. The slots not yet
                             ' filled are set to "- - - -" so the row still has a value in every
                             ' column.
                             If InStr(strRead, Chr(45) & Chr(45) & Chr(45)) > 0 Then
-                                While intRowCount < 13
-                                    strValues(intRowCount) = "- - - -"
-                                    intRowCount = intRowCount + 1
+                                While intColNr < 13
+                                    strValues(intColNr) = "- - - -"
+                                    intColNr = intColNr + 1
                                 End While
                                 Exit While
                             End If
@@ -508,8 +508,8 @@ Module modFrmCtrl
                             ' 10 and ";" is at 7, so I = 3 and the result is "A12". A line without
                             ' ";" gives InStr = 0, and then the whole line is kept.
                             I = Len(strRead) - InStr(strRead, ";")
-                            strValues(intRowCount) = Microsoft.VisualBasic.Right(strRead, I)
-                            intRowCount = intRowCount + 1
+                            strValues(intColNr) = Microsoft.VisualBasic.Right(strRead, I)
+                            intColNr = intColNr + 1
                         End While
                     End Using
                     ' A row is added only when the file could be read. If the file cannot be
@@ -535,8 +535,6 @@ Module modFrmCtrl
         Dim I As Integer
         Dim intMaxSelected As Integer = 1
         Dim intCountSelected As Integer = 0
-        ' This local variable hides the module field of the same name and holds the grid's row
-        ' count.
         Dim intRowCount As Integer = frmMaster.DataGridView1.Rows.Count
 
         'Existiert eine Datei selektiert ??*
