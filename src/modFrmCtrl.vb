@@ -651,7 +651,7 @@ Module modFrmCtrl
 
             frmMaster.ChartLogForce.ChartAreas(0).AxisX.Interval = 50       'Interval
             frmMaster.ChartLogForce.ChartAreas(0).AxisY.Maximum = 400  'Ende
-            frmMaster.ChartLogForce.ChartAreas(0).AxisY.Interval = 20       'Interval
+            frmMaster.ChartLogForce.ChartAreas(0).AxisY.Interval = intAxisYInterval3 '20
             intAxisXMax = intAxisXMaxStart
             intAxisYMax = intAxisYMaxStart
 
