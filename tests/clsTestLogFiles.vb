@@ -1,5 +1,3 @@
-Imports System.IO
-
 'Log-Files listen, anzeigen, abwählen, löschen, plotten über die Buttons im Tab Log-Files
 Public Class clsTestLogFiles
     Implements IDisposable

@@ -1,5 +1,3 @@
-Imports System.Windows.Forms.DataVisualization.Charting
-
 'Messung Kanal 1 mit Geräte-Zeilen direkt an measureValuesCh1, und die Skalierung der Live-Charts
 Public Class clsTestMeasure
     Implements IDisposable
@@ -69,7 +67,7 @@ Public Class clsTestMeasure
     'X wächst in 5-Minuten-Schritten, Y in 10er-Schritten; über 400 fällt weg; Kanal 2 hat eigene Skala
     <Fact>
     Public Sub TempAxesGrowPerChannel()
-        Dim area As ChartArea = frmMaster.ChartCh1.ChartAreas(0)
+        Dim area = frmMaster.ChartCh1.ChartAreas(0)
         initChart(frmMaster.ChartCh1)
         diffSecondsCh1 = 1900
         setTempPt(frmMaster.ChartCh1, 1, 75.4)

@@ -1,5 +1,3 @@
-Imports System.IO
-
 'Start mit und ohne "Gel Instruments.ini" neben der exe
 Public Class clsTestStart
 

@@ -1,5 +1,3 @@
-Imports System.IO
-Imports System.Reflection
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 'Hilfen der Tests: INI und Log-Files schreiben, frmMaster wie beim Programmstart laden, MsgBox beantworten
